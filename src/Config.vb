@@ -20,7 +20,7 @@ Public Class Config
     ''' <summary>
     ''' apps.conf is kept in the folder of the running executable.
     ''' </summary>
-    Private appldir As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+    Private appldir As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
 
     Public Shared Sub Main()
         Application.Run(My.Forms.Config)
@@ -39,8 +39,8 @@ Public Class Config
             rk.SetValue("CaptureInterval", Integer.Parse(txbInterval.Text))
             rk.SetValue("ScanShot", Integer.Parse(tbxScan.Text))
             ' 3 is stored when nothing is selected.
-            rk.SetValue("Layout", IIf(IsNothing(cobLayout.SelectedItem), 3, Integer.Parse(cobLayout.SelectedItem)))
-            rk.SetValue("snapQuality", IIf(IsNothing(coQuality.SelectedItem), 2, Integer.Parse(coQuality.SelectedItem)))
+            rk.SetValue("Layout", If(IsNothing(cobLayout.SelectedItem), 3, Integer.Parse(cobLayout.SelectedItem)))
+            rk.SetValue("snapQuality", If(IsNothing(coQuality.SelectedItem), 2, Integer.Parse(coQuality.SelectedItem)))
             ' No selection counts as Left/Right and is stored as 0. Anything else is stored as 1.
             If IsNothing(coOrientation.SelectedItem) OrElse coOrientation.SelectedItem.Equals("Left/Right") Then
                 rk.SetValue("Orientation", 0)
