@@ -11,6 +11,8 @@ Public Class ConfigTests
     Private Const KeyPath As String = "Software\wolf\Tools\VisualTasks"
     Private ReadOnly appsConf As String = Path.Combine(Path.GetDirectoryName(GetType(Config).Assembly.Location), "apps.conf")
     Private ReadOnly opened As New List(Of Form)
+    ' The values that Save writes, in the order that the tests give them.
+    Private Shared ReadOnly Names As String() = {"Opacity", "CaptureInterval", "ScanShot", "Layout", "snapQuality", "Orientation", "Background", "Smoothness", "PicSpace", "IntroAnimation"}
 
     Public Sub New()
         Registry.LocalMachine.DeleteSubKeyTree(KeyPath, False)
@@ -38,6 +40,10 @@ Public Class ConfigTests
             Return If(rk Is Nothing, Nothing, rk.GetValue(name))
         End Using
     End Function
+
+    Private Shared Sub AssertStored(ParamArray ByVal expected As Object())
+        Assert.Equal(expected, Names.Select(AddressOf Stored))
+    End Sub
 
     ' Runs the action and closes each form that it opens meanwhile (a message box); returns their count.
     Private Function ClosingMessages(ByVal action As Action) As Integer
@@ -69,17 +75,11 @@ Public Class ConfigTests
     <Fact>
     Public Sub OpeningShowsStoredValuesAndNames()
         Dim png As String = WritePng(5, 4)
+        Dim values As Object() = {200, 1500, 300, 4, 1, 1, png, 50, 7, 1}
         Using rk As RegistryKey = Registry.LocalMachine.CreateSubKey(KeyPath)
-            rk.SetValue("Opacity", 200)
-            rk.SetValue("CaptureInterval", 1500)
-            rk.SetValue("ScanShot", 300)
-            rk.SetValue("Layout", 4)
-            rk.SetValue("snapQuality", 1)
-            rk.SetValue("Orientation", 1)
-            rk.SetValue("Background", png)
-            rk.SetValue("Smoothness", 50)
-            rk.SetValue("PicSpace", 7)
-            rk.SetValue("IntroAnimation", 1)
+            For i As Integer = 0 To Names.Length - 1
+                rk.SetValue(Names(i), values(i))
+            Next
         End Using
         File.WriteAllLines(appsConf, {"Desktop", "Start"}, New UnicodeEncoding())
 
@@ -111,16 +111,7 @@ Public Class ConfigTests
         Assert.Equal(0, ClosingMessages(AddressOf f.buSave.PerformClick))
 
         Assert.True(f.IsDisposed)
-        Assert.Equal(3, Stored("Layout"))
-        Assert.Equal(2, Stored("snapQuality"))
-        Assert.Equal(0, Stored("Orientation"))
-        Assert.Equal(130, Stored("Opacity"))
-        Assert.Equal(2000, Stored("CaptureInterval"))
-        Assert.Equal(500, Stored("ScanShot"))
-        Assert.Equal("", Stored("Background"))
-        Assert.Equal(80, Stored("Smoothness"))
-        Assert.Equal(0, Stored("PicSpace"))
-        Assert.Equal(0, Stored("IntroAnimation"))
+        AssertStored(130, 2000, 500, 3, 2, 0, "", 80, 0, 0)
     End Sub
 
     <Fact>
@@ -140,16 +131,7 @@ Public Class ConfigTests
         Assert.Equal(0, ClosingMessages(AddressOf f.buSave.PerformClick))
 
         Assert.True(f.IsDisposed)
-        Assert.Equal(255, Stored("Opacity"))
-        Assert.Equal(1000, Stored("CaptureInterval"))
-        Assert.Equal(250, Stored("ScanShot"))
-        Assert.Equal(2, Stored("Layout"))
-        Assert.Equal(4, Stored("snapQuality"))
-        Assert.Equal(1, Stored("Orientation"))
-        Assert.Equal("/tmp/none.png", Stored("Background"))
-        Assert.Equal(240, Stored("Smoothness"))
-        Assert.Equal(12, Stored("PicSpace"))
-        Assert.Equal(1, Stored("IntroAnimation"))
+        AssertStored(255, 1000, 250, 2, 4, 1, "/tmp/none.png", 240, 12, 1)
     End Sub
 
     <Fact>

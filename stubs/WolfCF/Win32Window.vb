@@ -23,7 +23,6 @@ Namespace WolfCF
             Public message_type As IntPtr
             Public format As Integer
             Public data0 As IntPtr
-            Public data1 As IntPtr
         End Structure
 
         Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
