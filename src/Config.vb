@@ -27,7 +27,7 @@ Public Class Config
     End Sub
 
     Private Sub buSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buSave.Click
-        Dim rk As RegistryKey
+        Dim rk As RegistryKey = Nothing
         Try
             rk = Registry.LocalMachine.OpenSubKey("Software\wolf\Tools\VisualTasks", True)
             If IsNothing(rk) Then
@@ -76,6 +76,8 @@ Public Class Config
             sr.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            If Not IsNothing(rk) Then rk.Close()
         End Try
     End Sub
 
@@ -159,7 +161,9 @@ Public Class Config
     Private Sub SetImage(ByVal tex As String)
         If (File.Exists(tex)) Then
             Dim b As New Bitmap(tex)
+            Dim old As Image = pic1.Image
             pic1.Image = b
+            If Not IsNothing(old) Then old.Dispose()
             laRes.Text = b.Width & "x" & b.Height
 
         End If

@@ -195,6 +195,15 @@ Public Class ConfigTests
         f.tbxSpace.Focus()
         Application.DoEvents()
         Assert.Equal("3x2", f.laRes.Text)
+
+        ' A new picture releases the one shown before.
+        Dim shown As Image = f.pic1.Image
+        f.tbxPic.Focus()
+        f.tbxPic.Text = WritePng(4, 1)
+        f.tbxSpace.Focus()
+        Application.DoEvents()
+        Assert.Equal("4x1", f.laRes.Text)
+        Assert.Throws(Of ArgumentException)(Function() shown.Width)
     End Sub
 
     <Fact>
@@ -226,6 +235,8 @@ Public Class ConfigTests
         f.txbInterval.Text = "soon"
 
         Assert.Equal(1, ClosingMessages(AddressOf f.buSave.PerformClick))
+        ' The key is closed, so what was set is in Mono's registry files at once.
+        Assert.True(File.Exists(Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "LocalMachine/software/wolf/tools/visualtasks/values.xml")))
 
         Assert.False(f.IsDisposed)
         Assert.True(f.Visible)
