@@ -178,30 +178,29 @@ Public Class ConfigTests
         Assert.False(File.Exists(appsConf))
     End Sub
 
+    ' Types the path into the picture field and leaves it, as a user does.
+    Private Shared Sub EnterPicturePath(ByVal f As Config, ByVal path As String)
+        f.tbxPic.Focus()
+        f.tbxPic.Text = path
+        f.tbxSpace.Focus()
+        Application.DoEvents()
+    End Sub
+
     <Fact>
     Public Sub PicturePathShowsThePictureAndItsSize()
         Dim png As String = WritePng(3, 2)
         Dim f As Config = Open()
 
-        f.tbxPic.Focus()
-        f.tbxPic.Text = png
-        f.tbxSpace.Focus()
-        Application.DoEvents()
+        EnterPicturePath(f, png)
         Assert.Equal("3x2", f.laRes.Text)
         Assert.Equal(New Size(3, 2), f.pic1.Image.Size)
 
-        f.tbxPic.Focus()
-        f.tbxPic.Text = png & ".missing"
-        f.tbxSpace.Focus()
-        Application.DoEvents()
+        EnterPicturePath(f, png & ".missing")
         Assert.Equal("3x2", f.laRes.Text)
 
         ' A new picture releases the one shown before.
         Dim shown As Image = f.pic1.Image
-        f.tbxPic.Focus()
-        f.tbxPic.Text = WritePng(4, 1)
-        f.tbxSpace.Focus()
-        Application.DoEvents()
+        EnterPicturePath(f, WritePng(4, 1))
         Assert.Equal("4x1", f.laRes.Text)
         Assert.Throws(Of ArgumentException)(Function() shown.Width)
     End Sub
