@@ -27,7 +27,7 @@ Partial Class Config
     Friend WithEvents udOpacity As System.Windows.Forms.NumericUpDown
     Friend WithEvents tbxPic As System.Windows.Forms.TextBox
     Friend WithEvents pic1 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents buBrowse As System.Windows.Forms.Button
     Friend WithEvents laRes As System.Windows.Forms.Label
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
@@ -65,7 +65,7 @@ Partial Class Config
         Me.udOpacity = New System.Windows.Forms.NumericUpDown()
         Me.tbxPic = New System.Windows.Forms.TextBox()
         Me.pic1 = New System.Windows.Forms.PictureBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.buBrowse = New System.Windows.Forms.Button()
         Me.laRes = New System.Windows.Forms.Label()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
@@ -154,13 +154,13 @@ Partial Class Config
         Me.pic1.Size = New System.Drawing.Size(116, 90)
         Me.pic1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         '
-        'Button1
+        'buBrowse
         '
-        Me.Button1.Location = New System.Drawing.Point(99, 66)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(24, 20)
-        Me.Button1.TabIndex = 22
-        Me.Button1.Text = "..."
+        Me.buBrowse.Location = New System.Drawing.Point(99, 66)
+        Me.buBrowse.Name = "buBrowse"
+        Me.buBrowse.Size = New System.Drawing.Size(24, 20)
+        Me.buBrowse.TabIndex = 22
+        Me.buBrowse.Text = "..."
         '
         'laRes
         '
@@ -195,7 +195,7 @@ Partial Class Config
         Me.TabPage1.Controls.Add(Me.udOpacity)
         Me.TabPage1.Controls.Add(Me.laRes)
         Me.TabPage1.Controls.Add(Me.tbxPic)
-        Me.TabPage1.Controls.Add(Me.Button1)
+        Me.TabPage1.Controls.Add(Me.buBrowse)
         Me.TabPage1.Controls.Add(Me.pic1)
         Me.TabPage1.Location = New System.Drawing.Point(0, 0)
         Me.TabPage1.Name = "TabPage1"

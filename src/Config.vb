@@ -145,7 +145,7 @@ Public Class Config
         SetImage(tbxPic.Text)
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub buBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buBrowse.Click
         ' This is cleared first, so cancelling the dialog leaves an empty path, which clears the
         ' background setting.
         ofdFile.FileName = ""
