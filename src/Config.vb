@@ -67,13 +67,13 @@ Public Class Config
 
             ' False overwrites the file. UnicodeEncoding writes a byte order mark, which the
             ' reader in Config_Load detects.
-            Dim sr As StreamWriter = New StreamWriter((appldir & "\apps.conf"), False, New System.Text.UnicodeEncoding())
+            Dim sw As StreamWriter = New StreamWriter((appldir & "\apps.conf"), False, New System.Text.UnicodeEncoding())
 
             Dim s As String
             For Each s In lbxApps.Items
-                sr.WriteLine(s)
+                sw.WriteLine(s)
             Next
-            sr.Close()
+            sw.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
